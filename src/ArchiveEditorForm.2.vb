@@ -1,0 +1,233 @@
+Partial Public NotInheritable Class ArchiveEditorForm
+    Inherits System.Windows.Forms.Form
+
+    Private _archive As ItemRepository
+    Private _filePath As String
+    Private _entries As List(Of BudgetLine)
+
+    Private Sub OnAddClicked(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            ' A gauge throws ArgumentOutOfRangeException outside its Minimum..Maximum range. For
+            ' example, 150 on a 0-100 gauge fails before the record is written, so the gauge range
+            ' must cover the spin box range.
+            Me.ThirdProgressBar.Value = CInt(Me.ThirdNumericUpDown.Value)
+            ' The record stores a Long and the spin box holds a Decimal. CLng rounds half to even,
+            ' so 2.5 is stored as 2.
+            Me._entries(Me.ComboBox1.SelectedIndex).ThirdValue = CLng(Me.ThirdNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub OnEditClicked(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            Me.FourthProgressBar.Value = CInt(Me.FourthNumericUpDown.Value)
+            Me._entries(Me.ComboBox1.SelectedIndex).FourthValue = CLng(Me.FourthNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub OnSaveClicked(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            Me.FifthProgressBar.Value = CInt(Me.FifthNumericUpDown.Value)
+            Me._entries(Me.ComboBox1.SelectedIndex).FifthValue = CLng(Me.FifthNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub OnCopyClicked(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            Me.SixthProgressBar.Value = CInt(Me.SixthNumericUpDown.Value)
+            Me._entries(Me.ComboBox1.SelectedIndex).SixthValue = CLng(Me.SixthNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub OnPasteClicked(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            Me.SeventhProgressBar.Value = CInt(Me.SeventhNumericUpDown.Value)
+            Me._entries(Me.ComboBox1.SelectedIndex).SeventhValue = CLng(Me.SeventhNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub OnClearClicked(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            Me.EighthProgressBar.Value = CInt(Me.EighthNumericUpDown.Value)
+            Me._entries(Me.ComboBox1.SelectedIndex).EighthValue = CLng(Me.EighthNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub LoadSelectedLine(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            ' Expects a selection. SelectedIndex is -1 when nothing is selected, and the list
+            ' indexer throws for it.
+            Dim f As BudgetLine = Me._entries(Me.ComboBox1.SelectedIndex)
+            Me.InputTextBox.Text = f.Label
+            ' Each spin box throws if the stored value lies outside its Minimum..Maximum range.
+            ' Spin boxes are filled before gauges, so a failure here leaves every gauge unchanged.
+            Me.FirstNumericUpDown.Value = CDec(f.FirstValue)
+            Me.SecondNumericUpDown.Value = CDec(f.SecondValue)
+            Me.ThirdNumericUpDown.Value = CDec(f.ThirdValue)
+            Me.FourthNumericUpDown.Value = CDec(f.FourthValue)
+            Me.FifthNumericUpDown.Value = CDec(f.FifthValue)
+            Me.SixthNumericUpDown.Value = CDec(f.SixthValue)
+            Me.SeventhNumericUpDown.Value = CDec(f.SeventhValue)
+            Me.EighthNumericUpDown.Value = CDec(f.EighthValue)
+            ' CInt throws OverflowException for stored values above Int32.MaxValue (2147483647),
+            ' even when the spin box accepted them.
+            Me.FirstProgressBar.Value = CInt(f.FirstValue)
+            Me.SecondProgressBar.Value = CInt(f.SecondValue)
+            Me.ThirdProgressBar.Value = CInt(f.ThirdValue)
+            Me.FourthProgressBar.Value = CInt(f.FourthValue)
+            Me.FifthProgressBar.Value = CInt(f.FifthValue)
+            Me.SixthProgressBar.Value = CInt(f.SixthValue)
+            Me.SeventhProgressBar.Value = CInt(f.SeventhValue)
+            Me.EighthProgressBar.Value = CInt(f.EighthValue)
+            f = Nothing
+        End If
+    End Sub
+
+    Private Sub OnDeleteClicked(ByVal d As Object, ByVal e As EventArgs)
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            ' The record and its list entry receive the same text, so the two stay in step.
+            Me._entries(Me.ComboBox1.SelectedIndex).Label = Me.InputTextBox.Text
+            Me.ComboBox1.Items(Me.ComboBox1.SelectedIndex) = Me.InputTextBox.Text
+        End If
+    End Sub
+
+    Private Sub RestoreAllValues(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Dim f As New List(Of NumericUpDown)
+                    ' Only direct children of the form are scanned. Spin boxes inside a panel or
+                    ' group box are not reached.
+                    For i = 0 To Me.Controls.Count - 1
+                        ' Every control whose name contains this text must be a NumericUpDown, or
+                        ' CType throws InvalidCastException.
+                        If Me.Controls(i).Name.Contains(StringTable.GetText(2622)) Then
+                            f.Add(CType(Me.Controls(i), NumericUpDown))
+                        End If
+                    Next
+                    ' Matches are collected before any value is set, so the loop above reads
+                    ' Controls without interleaved changes.
+                    For i = 0 To f.Count - 1
+                        f(i).Value = f(i).Maximum
+                    Next
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreFirstValue(ByVal d As Object, ByVal e As EventArgs)
+        ' All three fields must be set before a spin box is touched; any missing one makes the
+        ' click do nothing.
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    ' This changes only the spin box. The record and gauge change only if a
+                    ' ValueChanged handler copies the value on.
+                    Me.FirstNumericUpDown.Value = Me.FirstNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreSecondValue(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Me.SecondNumericUpDown.Value = Me.SecondNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreThirdValue(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Me.ThirdNumericUpDown.Value = Me.ThirdNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreFourthValue(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Me.FourthNumericUpDown.Value = Me.FourthNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreFifthValue(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Me.FifthNumericUpDown.Value = Me.FifthNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreSixthValue(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Me.SixthNumericUpDown.Value = Me.SixthNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreSeventhValue(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Me.SeventhNumericUpDown.Value = Me.SeventhNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub RestoreEighthValue(ByVal d As Object, ByVal e As EventArgs)
+        If Me._filePath IsNot Nothing Then
+            If Me._archive IsNot Nothing Then
+                If Not Me._entries Is Nothing Then
+                    Me.EighthNumericUpDown.Value = Me.EighthNumericUpDown.Maximum
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub ShowSummary(ByVal d As Object, ByVal e As EventArgs)
+        Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
+        With f
+            ' The first line carries the form's current caption, so it reflects any caption set at
+            ' run time.
+            .AppendLine(StringTable.GetText(2649) & Me.Text)
+            .AppendLine(StringTable.GetText(2750))
+            .AppendLine(StringTable.GetText(2781))
+            .AppendLine(StringTable.GetText(2822))
+            .AppendLine(StringTable.GetText(2885))
+            .AppendLine(StringTable.GetText(2932))
+            Dim g As MsgBoxResult = MsgBox(.ToString, MsgBoxStyle.Information)
+        End With
+    End Sub
+
+    Private Sub ShowHelp(ByVal d As Object, ByVal e As EventArgs)
+        Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
+        With f
+            .AppendLine(StringTable.GetText(3009))
+            .AppendLine(StringTable.GetText(3118))
+            .AppendLine(StringTable.GetText(3195))
+            .AppendLine(StringTable.GetText(3276))
+            MsgBox(.ToString, MsgBoxStyle.Information)
+        End With
+    End Sub
+
+    Private Sub OnLinkClicked(ByVal d As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        ' Process.Start hands the text to the shell. A target with no handler raises
+        ' Win32Exception, which is not caught here.
+        Dim f As Process = Process.Start(StringTable.GetText(3301))
+    End Sub
+
+End Class
