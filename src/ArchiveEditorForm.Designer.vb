@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public NotInheritable Class ArchiveEditorForm
     Inherits System.Windows.Forms.Form
 
@@ -37,4 +38,11 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Friend WithEvents ThirdButton As System.Windows.Forms.Button
     Friend WithEvents FourthButton As System.Windows.Forms.Button
     Friend WithEvents FifthButton As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
 End Class
