@@ -4,8 +4,23 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Private _archive As ItemRepository
     Private _filePath As String
     Private _entries As List(Of BudgetLine)
+    Private Const RecordSize As Integer = 48
 
-    Private Sub OnAddClicked(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnFirstValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles FirstNumericUpDown.ValueChanged
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            Me.FirstProgressBar.Value = CInt(Me.FirstNumericUpDown.Value)
+            Me._entries(Me.ComboBox1.SelectedIndex).FirstValue = CLng(Me.FirstNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub OnSecondValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles SecondNumericUpDown.ValueChanged
+        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+            Me.SecondProgressBar.Value = CInt(Me.SecondNumericUpDown.Value)
+            Me._entries(Me.ComboBox1.SelectedIndex).SecondValue = CLng(Me.SecondNumericUpDown.Value)
+        End If
+    End Sub
+
+    Private Sub OnAddClicked(ByVal d As Object, ByVal e As EventArgs) Handles ThirdNumericUpDown.ValueChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             ' A gauge throws ArgumentOutOfRangeException outside its Minimum..Maximum range. For
             ' example, 150 on a 0-100 gauge fails before the record is written, so the gauge range
@@ -17,42 +32,42 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub OnEditClicked(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnEditClicked(ByVal d As Object, ByVal e As EventArgs) Handles FourthNumericUpDown.ValueChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             Me.FourthProgressBar.Value = CInt(Me.FourthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FourthValue = CLng(Me.FourthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnSaveClicked(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnSaveClicked(ByVal d As Object, ByVal e As EventArgs) Handles FifthNumericUpDown.ValueChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             Me.FifthProgressBar.Value = CInt(Me.FifthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FifthValue = CLng(Me.FifthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnCopyClicked(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnCopyClicked(ByVal d As Object, ByVal e As EventArgs) Handles SixthNumericUpDown.ValueChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             Me.SixthProgressBar.Value = CInt(Me.SixthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SixthValue = CLng(Me.SixthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnPasteClicked(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnPasteClicked(ByVal d As Object, ByVal e As EventArgs) Handles SeventhNumericUpDown.ValueChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             Me.SeventhProgressBar.Value = CInt(Me.SeventhNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SeventhValue = CLng(Me.SeventhNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnClearClicked(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnClearClicked(ByVal d As Object, ByVal e As EventArgs) Handles EighthNumericUpDown.ValueChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             Me.EighthProgressBar.Value = CInt(Me.EighthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).EighthValue = CLng(Me.EighthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub LoadSelectedLine(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub LoadSelectedLine(ByVal d As Object, ByVal e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             ' Expects a selection. SelectedIndex is -1 when nothing is selected, and the list
             ' indexer throws for it.
@@ -82,7 +97,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub OnDeleteClicked(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnDeleteClicked(ByVal d As Object, ByVal e As EventArgs) Handles InputTextBox.TextChanged
         If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
             ' The record and its list entry receive the same text, so the two stay in step.
             Me._entries(Me.ComboBox1.SelectedIndex).Label = Me.InputTextBox.Text
@@ -90,7 +105,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreAllValues(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreAllValues(ByVal d As Object, ByVal e As EventArgs) Handles FirstButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -114,7 +129,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreFirstValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreFirstValue(ByVal d As Object, ByVal e As EventArgs) Handles SecondButton.Click
         ' All three fields must be set before a spin box is touched; any missing one makes the
         ' click do nothing.
         If Me._filePath IsNot Nothing Then
@@ -128,7 +143,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSecondValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreSecondValue(ByVal d As Object, ByVal e As EventArgs) Handles ThirdButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -138,7 +153,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreThirdValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreThirdValue(ByVal d As Object, ByVal e As EventArgs) Handles FourthButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -148,7 +163,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreFourthValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreFourthValue(ByVal d As Object, ByVal e As EventArgs) Handles FifthButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -158,7 +173,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreFifthValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreFifthValue(ByVal d As Object, ByVal e As EventArgs) Handles Button6.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -168,7 +183,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSixthValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreSixthValue(ByVal d As Object, ByVal e As EventArgs) Handles Button7.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -178,7 +193,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSeventhValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreSeventhValue(ByVal d As Object, ByVal e As EventArgs) Handles Button8.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -188,7 +203,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreEighthValue(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub RestoreEighthValue(ByVal d As Object, ByVal e As EventArgs) Handles Button9.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -198,7 +213,68 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub ShowSummary(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub OnFormLoad(ByVal d As Object, ByVal e As EventArgs) Handles Me.Load
+        Using f As New OpenFileDialog
+            If f.ShowDialog(Me) = DialogResult.OK Then
+                Me.OpenArchive(f.FileName)
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The save is read big-endian: one 48-byte record after another, a name in 16 bytes of
+    ''' zero-padded ASCII, then eight 32-bit values. Bytes after the last whole record are kept.
+    ''' The name is read and written little-endian, since big-endian reverses text too.
+    ''' </summary>
+    Friend Sub OpenArchive(ByVal path As String)
+        Me._archive = New ItemRepository(IO.File.ReadAllBytes(path), ItemRepository.Endian.BigEndian)
+        Me._entries = New List(Of BudgetLine)
+        For i = 0 To CInt(Me._archive.Length \ RecordSize) - 1
+            Me._archive.Position = CULng(i * RecordSize)
+            Dim f As New BudgetLine
+            f.Label = Me._archive.ReadString(ItemRepository.StringType.ASCII, 16, ItemRepository.Endian.LittleEndian).TrimEnd(ChrW(0))
+            f.FirstValue = Me._archive.ReadInt32()
+            f.SecondValue = Me._archive.ReadInt32()
+            f.ThirdValue = Me._archive.ReadInt32()
+            f.FourthValue = Me._archive.ReadInt32()
+            f.FifthValue = Me._archive.ReadInt32()
+            f.SixthValue = Me._archive.ReadInt32()
+            f.SeventhValue = Me._archive.ReadInt32()
+            f.EighthValue = Me._archive.ReadInt32()
+            Me._entries.Add(f)
+            Me.ComboBox1.Items.Add(f.Label)
+        Next
+        Me._filePath = path
+        Me.ComboBox1.SelectedIndex = 0
+    End Sub
+
+    Private Sub SaveArchive(ByVal d As Object, ByVal e As EventArgs) Handles FirstToolButton.Click
+        If Me._filePath IsNot Nothing Then
+            For i = 0 To Me._entries.Count - 1
+                Dim f As BudgetLine = Me._entries(i)
+                Me._archive.Position = CULng(i * RecordSize)
+                Me._archive.FillStream(16)
+                Me._archive.SeekBack()
+                Me._archive.WriteString(f.Label, ItemRepository.StringType.ASCII, ItemRepository.Endian.LittleEndian)
+                Me._archive.Position = CULng(i * RecordSize + 16)
+                Me._archive.WriteInt32(CInt(f.FirstValue))
+                Me._archive.WriteInt32(CInt(f.SecondValue))
+                Me._archive.WriteInt32(CInt(f.ThirdValue))
+                Me._archive.WriteInt32(CInt(f.FourthValue))
+                Me._archive.WriteInt32(CInt(f.FifthValue))
+                Me._archive.WriteInt32(CInt(f.SixthValue))
+                Me._archive.WriteInt32(CInt(f.SeventhValue))
+                Me._archive.WriteInt32(CInt(f.EighthValue))
+            Next
+            IO.File.WriteAllBytes(Me._filePath, Me._archive.Data)
+        End If
+    End Sub
+
+    Private Sub ExitEditor(ByVal d As Object, ByVal e As EventArgs) Handles ThirdToolButton.Click
+        Me.Close()
+    End Sub
+
+    Private Sub ShowSummary(ByVal d As Object, ByVal e As EventArgs) Handles SecondToolButton.Click
         Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
         With f
             ' The first line carries the form's current caption, so it reflects any caption set at
@@ -213,7 +289,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End With
     End Sub
 
-    Private Sub ShowHelp(ByVal d As Object, ByVal e As EventArgs)
+    Private Sub ShowHelp(ByVal d As Object, ByVal e As EventArgs) Handles FourthToolButton.Click
         Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
         With f
             .AppendLine(StringTable.GetText(3009))
@@ -224,7 +300,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End With
     End Sub
 
-    Private Sub OnLinkClicked(ByVal d As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub OnLinkClicked(ByVal d As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Process.Start hands the text to the shell. A target with no handler raises
         ' Win32Exception, which is not caught here.
         Dim f As Process = Process.Start(StringTable.GetText(3301))
