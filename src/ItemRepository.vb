@@ -100,7 +100,7 @@ Public NotInheritable Class ItemRepository
 	End Function
 
 	Public Function ReadSByte() As SByte
-		Return Convert.ToSByte(ReadByte())
+		Return CSByte(CInt(ReadByte()) << 24 >> 24)
 	End Function
 
 	Public Function ReadUInt16(ByVal order As Endian) As UShort
@@ -121,12 +121,12 @@ Public NotInheritable Class ItemRepository
 
 	Public Function ReadInt24(ByVal order As Endian) As Integer
 		Dim bytes As Byte() = ReadBytes(3, order)
-		Return CType(CInt(CInt(bytes(2)) << 0) Or CInt(CInt(bytes(1)) << 0), Integer) Or bytes(0)
+		Return (CInt(bytes(2)) << 24 Or CInt(bytes(1)) << 16 Or CInt(bytes(0)) << 8) >> 8
 	End Function
 
 	Public Function ReadUInt24(ByVal order As Endian) As UInteger
 		Dim bytes As Byte() = ReadBytes(3, order)
-		Return CType(CType(CType(CType(CUInt(CType(CType(CType(CInt(CInt(bytes(2)) << 0), Integer) Or CInt(CInt(bytes(1)) << 0), Integer), Byte)), Integer) << 0, Integer), UInteger), UInteger) Or bytes(0)
+		Return CUInt(bytes(2)) << 16 Or CUInt(bytes(1)) << 8 Or bytes(0)
 	End Function
 
 	Public Function ReadInt24() As Integer
@@ -170,11 +170,11 @@ Public NotInheritable Class ItemRepository
 	End Function
 
 	Public Function ReadDateTime(ByVal order As Endian) As DateTime
-		Return Convert.ToDateTime(CInt(ReadUInt64(order)))
+		Return DateTime.FromBinary(ReadInt64(order))
 	End Function
 
 	Public Function ReadDateTime() As DateTime
-		Return Convert.ToDateTime(CInt(ReadUInt64(mEndianness)))
+		Return DateTime.FromBinary(ReadInt64(mEndianness))
 	End Function
 
 	Public Function ReadSingle(ByVal order As Endian) As Single
@@ -200,7 +200,7 @@ Public NotInheritable Class ItemRepository
 	''' </summary>
 	Private Sub SearchBytes(ByVal pattern As Byte(), ByVal origin As Integer, ByVal firstOnly As Boolean, ByVal endOffset As Integer, ByVal results As List(Of Long))
 		Dim offset As Integer = Array.IndexOf(Of Byte)(mBuffer, pattern(0), origin)
-		While offset > 0 AndAlso offset < endOffset - pattern.Length
+		While offset >= 0 AndAlso offset <= endOffset - pattern.Length
 			If results.Count > 0 AndAlso firstOnly <> False Then
 				Exit While
 			End If
@@ -282,7 +282,7 @@ Public NotInheritable Class ItemRepository
 	End Function
 
 	Public Function PeekSByte() As SByte
-		Return Convert.ToSByte(PeekByte())
+		Return CSByte(CInt(PeekByte()) << 24 >> 24)
 	End Function
 
 	Public Function PeekUInt16(ByVal order As Endian) As UShort
@@ -303,12 +303,12 @@ Public NotInheritable Class ItemRepository
 
 	Public Function PeekInt24(ByVal order As Endian) As Integer
 		Dim bytes As Byte() = PeekBytes(3, order)
-		Return CType(CInt(CInt(bytes(2)) << 0) Or CInt(CInt(bytes(1)) << 0), Integer) Or bytes(0)
+		Return (CInt(bytes(2)) << 24 Or CInt(bytes(1)) << 16 Or CInt(bytes(0)) << 8) >> 8
 	End Function
 
 	Public Function PeekUInt24(ByVal order As Endian) As UInteger
 		Dim bytes As Byte() = PeekBytes(3, order)
-		Return CType(CType(CType(CType(CUInt(CType(CType(CType(CInt(CInt(bytes(2)) << 0), Integer) Or CInt(CInt(bytes(1)) << 0), Integer), Byte)), Integer) << 0, Integer), UInteger), UInteger) Or bytes(0)
+		Return CUInt(bytes(2)) << 16 Or CUInt(bytes(1)) << 8 Or bytes(0)
 	End Function
 
 	Public Function PeekInt24() As Integer
@@ -352,11 +352,11 @@ Public NotInheritable Class ItemRepository
 	End Function
 
 	Public Function PeekDateTime(ByVal order As Endian) As DateTime
-		Return Convert.ToDateTime(CInt(PeekUInt64(order)))
+		Return DateTime.FromBinary(PeekInt64(order))
 	End Function
 
 	Public Function PeekDateTime() As DateTime
-		Return Convert.ToDateTime(CInt(PeekUInt64(mEndianness)))
+		Return DateTime.FromBinary(PeekInt64(mEndianness))
 	End Function
 
 	Public Function PeekSingle(ByVal order As Endian) As Single
@@ -389,10 +389,10 @@ Public NotInheritable Class ItemRepository
 			Throw New Exception(StringTable.GetString(280))
 		End If
 		mLastPosition = mPosition
-		' Array.Reverse works in place, so a big-endian write leaves the caller's own array
-		' reversed. The numeric writers pass fresh arrays from BitConverter, so they are
-		' unaffected.
+		' Array.Reverse works in place, so a big-endian write reverses a copy and leaves the
+		' caller's own array as it was.
 		If Not order <> Endian.BigEndian Then
+			data = CType(data.Clone(), Byte())
 			Array.Reverse(data)
 		End If
 		Array.Copy(data, sourceIndex, mBuffer, destinationIndex, count)
@@ -419,7 +419,7 @@ Public NotInheritable Class ItemRepository
 	End Sub
 
 	Public Sub WriteSByte(ByVal value As SByte)
-		mBuffer(CInt(mPosition)) = CByte(value)
+		mBuffer(CInt(mPosition)) = CByte(value And 255)
 		mPosition = CULng(mPosition + 1)
 	End Sub
 
@@ -451,7 +451,7 @@ Public NotInheritable Class ItemRepository
 	End Sub
 
 	Public Sub WriteUInt24(ByVal value As UInteger)
-		Me.WriteBytes(GetInt24Bytes(CInt(value)), mEndianness)
+		Me.WriteBytes(GetInt24Bytes(CInt(value Xor &H800000UI) - &H800000), mEndianness)
 	End Sub
 
 	Public Sub WriteInt24(ByVal value As Integer, ByVal order As Endian)
@@ -459,7 +459,7 @@ Public NotInheritable Class ItemRepository
 	End Sub
 
 	Public Sub WriteUInt24(ByVal value As UInteger, ByVal order As Endian)
-		Me.WriteBytes(GetInt24Bytes(CInt(value)), order)
+		Me.WriteBytes(GetInt24Bytes(CInt(value Xor &H800000UI) - &H800000), order)
 	End Sub
 
 
@@ -497,11 +497,11 @@ Public NotInheritable Class ItemRepository
 	End Sub
 
 	Public Sub WriteDateTime(ByVal value As DateTime)
-		Me.WriteInt64(CType(CType(Convert.ToInt64(value), Integer), Long))
+		Me.WriteInt64(value.ToBinary())
 	End Sub
 
 	Public Sub WriteDateTime(ByVal value As DateTime, ByVal order As Endian)
-		Me.WriteInt64(CType(CType(Convert.ToInt64(value), Integer), Long), order)
+		Me.WriteInt64(value.ToBinary(), order)
 	End Sub
 
 
@@ -604,18 +604,18 @@ Public NotInheritable Class ItemRepository
 
 
 	''' <summary>
-	''' Accepts the signed 24-bit range, -2^23 to 2^23-1. Output is most significant byte first:
-	''' 0x123456 gives 12 34 56, and -1 gives FF FF FF. WriteUInt24 goes through CInt, so
-	''' unsigned values above 8388607 such as 0xFFFFFF are rejected here.
+	''' Accepts the signed 24-bit range, -2^23 to 2^23-1. Output is least significant byte first,
+	''' as BitConverter gives it: 0x123456 gives 56 34 12, and -1 gives FF FF FF. WriteUInt24 maps
+	''' 0x800000 to 0xFFFFFF onto -2^23 to -1, which have the same three bytes.
 	''' </summary>
 	Public Function GetInt24Bytes(ByVal value As Integer) As Byte()
 		If value < -8388608 OrElse value > 8388607 Then
 			Throw New Exception(StringTable.GetString(445))
 		End If
 		Dim bytes As Byte() = New Byte(2) {}
-		bytes(2) = CByte(value And 255)
+		bytes(0) = CByte(value And 255)
 		bytes(1) = CByte((value >> 8) And 255)
-		bytes(0) = CByte((value >> 16) And 255)
+		bytes(2) = CByte((value >> 16) And 255)
 		Return bytes
 	End Function
 
