@@ -7,21 +7,21 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Private Const RecordSize As Integer = 48
 
     Private Sub OnFirstValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles FirstNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.FirstProgressBar.Value = CInt(Me.FirstNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FirstValue = CLng(Me.FirstNumericUpDown.Value)
         End If
     End Sub
 
     Private Sub OnSecondValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles SecondNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.SecondProgressBar.Value = CInt(Me.SecondNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SecondValue = CLng(Me.SecondNumericUpDown.Value)
         End If
     End Sub
 
     Private Sub OnAddClicked(ByVal d As Object, ByVal e As EventArgs) Handles ThirdNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             ' A gauge throws ArgumentOutOfRangeException outside its Minimum..Maximum range. For
             ' example, 150 on a 0-100 gauge fails before the record is written, so the gauge range
             ' must cover the spin box range.
@@ -33,42 +33,42 @@ Partial Public NotInheritable Class ArchiveEditorForm
     End Sub
 
     Private Sub OnEditClicked(ByVal d As Object, ByVal e As EventArgs) Handles FourthNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.FourthProgressBar.Value = CInt(Me.FourthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FourthValue = CLng(Me.FourthNumericUpDown.Value)
         End If
     End Sub
 
     Private Sub OnSaveClicked(ByVal d As Object, ByVal e As EventArgs) Handles FifthNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.FifthProgressBar.Value = CInt(Me.FifthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FifthValue = CLng(Me.FifthNumericUpDown.Value)
         End If
     End Sub
 
     Private Sub OnCopyClicked(ByVal d As Object, ByVal e As EventArgs) Handles SixthNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.SixthProgressBar.Value = CInt(Me.SixthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SixthValue = CLng(Me.SixthNumericUpDown.Value)
         End If
     End Sub
 
     Private Sub OnPasteClicked(ByVal d As Object, ByVal e As EventArgs) Handles SeventhNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.SeventhProgressBar.Value = CInt(Me.SeventhNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SeventhValue = CLng(Me.SeventhNumericUpDown.Value)
         End If
     End Sub
 
     Private Sub OnClearClicked(ByVal d As Object, ByVal e As EventArgs) Handles EighthNumericUpDown.ValueChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.EighthProgressBar.Value = CInt(Me.EighthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).EighthValue = CLng(Me.EighthNumericUpDown.Value)
         End If
     End Sub
 
     Private Sub LoadSelectedLine(ByVal d As Object, ByVal e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             ' Expects a selection. SelectedIndex is -1 when nothing is selected, and the list
             ' indexer throws for it.
             Dim f As BudgetLine = Me._entries(Me.ComboBox1.SelectedIndex)
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
     End Sub
 
     Private Sub OnDeleteClicked(ByVal d As Object, ByVal e As EventArgs) Handles InputTextBox.TextChanged
-        If Not _entries Is Nothing OrElse Not _archive Is Nothing Then
+        If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             ' The record and its list entry receive the same text, so the two stay in step.
             Me._entries(Me.ComboBox1.SelectedIndex).Label = Me.InputTextBox.Text
             Me.ComboBox1.Items(Me.ComboBox1.SelectedIndex) = Me.InputTextBox.Text
@@ -224,9 +224,11 @@ Partial Public NotInheritable Class ArchiveEditorForm
     ''' <summary>
     ''' The save is read big-endian: one 48-byte record after another, a name in 16 bytes of
     ''' zero-padded ASCII, then eight 32-bit values. Bytes after the last whole record are kept.
-    ''' The name is read and written little-endian, since big-endian reverses text too.
+    ''' The name is read and written little-endian, since big-endian reverses text too. A file
+    ''' shorter than one record is not opened, and the window stays as it was.
     ''' </summary>
     Friend Sub OpenArchive(ByVal path As String)
+        If New IO.FileInfo(path).Length < RecordSize Then Return
         Me._archive = New ItemRepository(IO.File.ReadAllBytes(path), ItemRepository.Endian.BigEndian)
         Me._entries = New List(Of BudgetLine)
         For i = 0 To CInt(Me._archive.Length \ RecordSize) - 1

@@ -83,6 +83,8 @@ Public Class ArchiveEditorFormTests
 
     <Fact>
     Public Sub ControlsDoNothingBeforeASaveIsOpen()
+        IO.File.WriteAllBytes(_path, {1, 2, 3})
+        _form.OpenArchive(_path)
         _form.SecondButton.PerformClick()
         _form.FirstNumericUpDown.Value = 7
         _form.FirstToolButton.PerformClick()
