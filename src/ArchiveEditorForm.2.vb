@@ -6,21 +6,21 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Private _entries As List(Of BudgetLine)
     Private Const RecordSize As Integer = 48
 
-    Private Sub OnFirstValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles FirstNumericUpDown.ValueChanged
+    Private Sub OnFirstValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FirstNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.FirstProgressBar.Value = CInt(Me.FirstNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FirstValue = CLng(Me.FirstNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnSecondValueChanged(ByVal d As Object, ByVal e As EventArgs) Handles SecondNumericUpDown.ValueChanged
+    Private Sub OnSecondValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SecondNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.SecondProgressBar.Value = CInt(Me.SecondNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SecondValue = CLng(Me.SecondNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnAddClicked(ByVal d As Object, ByVal e As EventArgs) Handles ThirdNumericUpDown.ValueChanged
+    Private Sub OnThirdValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             ' A gauge throws ArgumentOutOfRangeException outside its Minimum..Maximum range. For
             ' example, 150 on a 0-100 gauge fails before the record is written, so the gauge range
@@ -32,42 +32,42 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub OnEditClicked(ByVal d As Object, ByVal e As EventArgs) Handles FourthNumericUpDown.ValueChanged
+    Private Sub OnFourthValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FourthNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.FourthProgressBar.Value = CInt(Me.FourthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FourthValue = CLng(Me.FourthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnSaveClicked(ByVal d As Object, ByVal e As EventArgs) Handles FifthNumericUpDown.ValueChanged
+    Private Sub OnFifthValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FifthNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.FifthProgressBar.Value = CInt(Me.FifthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).FifthValue = CLng(Me.FifthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnCopyClicked(ByVal d As Object, ByVal e As EventArgs) Handles SixthNumericUpDown.ValueChanged
+    Private Sub OnSixthValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SixthNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.SixthProgressBar.Value = CInt(Me.SixthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SixthValue = CLng(Me.SixthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnPasteClicked(ByVal d As Object, ByVal e As EventArgs) Handles SeventhNumericUpDown.ValueChanged
+    Private Sub OnSeventhValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SeventhNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.SeventhProgressBar.Value = CInt(Me.SeventhNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).SeventhValue = CLng(Me.SeventhNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub OnClearClicked(ByVal d As Object, ByVal e As EventArgs) Handles EighthNumericUpDown.ValueChanged
+    Private Sub OnEighthValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles EighthNumericUpDown.ValueChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             Me.EighthProgressBar.Value = CInt(Me.EighthNumericUpDown.Value)
             Me._entries(Me.ComboBox1.SelectedIndex).EighthValue = CLng(Me.EighthNumericUpDown.Value)
         End If
     End Sub
 
-    Private Sub LoadSelectedLine(ByVal d As Object, ByVal e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+    Private Sub LoadSelectedLine(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             ' Expects a selection. SelectedIndex is -1 when nothing is selected, and the list
             ' indexer throws for it.
@@ -97,7 +97,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub OnDeleteClicked(ByVal d As Object, ByVal e As EventArgs) Handles InputTextBox.TextChanged
+    Private Sub OnNameChanged(ByVal sender As Object, ByVal e As EventArgs) Handles InputTextBox.TextChanged
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             ' The record and its list entry receive the same text, so the two stay in step.
             Me._entries(Me.ComboBox1.SelectedIndex).Label = Me.InputTextBox.Text
@@ -105,7 +105,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreAllValues(ByVal d As Object, ByVal e As EventArgs) Handles FirstButton.Click
+    Private Sub RestoreAllValues(ByVal sender As Object, ByVal e As EventArgs) Handles FirstButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -129,7 +129,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreFirstValue(ByVal d As Object, ByVal e As EventArgs) Handles SecondButton.Click
+    Private Sub RestoreFirstValue(ByVal sender As Object, ByVal e As EventArgs) Handles SecondButton.Click
         ' All three fields must be set before a spin box is touched; any missing one makes the
         ' click do nothing.
         If Me._filePath IsNot Nothing Then
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSecondValue(ByVal d As Object, ByVal e As EventArgs) Handles ThirdButton.Click
+    Private Sub RestoreSecondValue(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -153,7 +153,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreThirdValue(ByVal d As Object, ByVal e As EventArgs) Handles FourthButton.Click
+    Private Sub RestoreThirdValue(ByVal sender As Object, ByVal e As EventArgs) Handles FourthButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -163,7 +163,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreFourthValue(ByVal d As Object, ByVal e As EventArgs) Handles FifthButton.Click
+    Private Sub RestoreFourthValue(ByVal sender As Object, ByVal e As EventArgs) Handles FifthButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -173,7 +173,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreFifthValue(ByVal d As Object, ByVal e As EventArgs) Handles Button6.Click
+    Private Sub RestoreFifthValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button6.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -183,7 +183,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSixthValue(ByVal d As Object, ByVal e As EventArgs) Handles Button7.Click
+    Private Sub RestoreSixthValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button7.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSeventhValue(ByVal d As Object, ByVal e As EventArgs) Handles Button8.Click
+    Private Sub RestoreSeventhValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button8.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreEighthValue(ByVal d As Object, ByVal e As EventArgs) Handles Button9.Click
+    Private Sub RestoreEighthValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button9.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub OnFormLoad(ByVal d As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Using f As New OpenFileDialog
             If f.ShowDialog(Me) = DialogResult.OK Then
                 Me.OpenArchive(f.FileName)
@@ -250,7 +250,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.ComboBox1.SelectedIndex = 0
     End Sub
 
-    Private Sub SaveArchive(ByVal d As Object, ByVal e As EventArgs) Handles FirstToolButton.Click
+    Private Sub SaveArchive(ByVal sender As Object, ByVal e As EventArgs) Handles FirstToolButton.Click
         If Me._filePath IsNot Nothing Then
             For i = 0 To Me._entries.Count - 1
                 Dim f As BudgetLine = Me._entries(i)
@@ -272,11 +272,11 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub ExitEditor(ByVal d As Object, ByVal e As EventArgs) Handles ThirdToolButton.Click
+    Private Sub ExitEditor(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdToolButton.Click
         Me.Close()
     End Sub
 
-    Private Sub ShowSummary(ByVal d As Object, ByVal e As EventArgs) Handles SecondToolButton.Click
+    Private Sub ShowSummary(ByVal sender As Object, ByVal e As EventArgs) Handles SecondToolButton.Click
         Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
         With f
             ' The first line carries the form's current caption, so it reflects any caption set at
@@ -291,7 +291,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End With
     End Sub
 
-    Private Sub ShowHelp(ByVal d As Object, ByVal e As EventArgs) Handles FourthToolButton.Click
+    Private Sub ShowHelp(ByVal sender As Object, ByVal e As EventArgs) Handles FourthToolButton.Click
         Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
         With f
             .AppendLine(StringTable.GetText(3009))
@@ -302,7 +302,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End With
     End Sub
 
-    Private Sub OnLinkClicked(ByVal d As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Private Sub OnLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Process.Start hands the text to the shell. A target with no handler raises
         ' Win32Exception, which is not caught here.
         Dim f As Process = Process.Start(StringTable.GetText(3301))
