@@ -93,7 +93,6 @@ Partial Public NotInheritable Class ArchiveEditorForm
             Me.SixthProgressBar.Value = CInt(f.SixthValue)
             Me.SeventhProgressBar.Value = CInt(f.SeventhValue)
             Me.EighthProgressBar.Value = CInt(f.EighthValue)
-            f = Nothing
         End If
     End Sub
 
@@ -287,7 +286,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
             .AppendLine(StringTable.GetText(2822))
             .AppendLine(StringTable.GetText(2885))
             .AppendLine(StringTable.GetText(2932))
-            Dim g As MsgBoxResult = MsgBox(.ToString, MsgBoxStyle.Information)
+            MsgBox(.ToString, MsgBoxStyle.Information)
         End With
     End Sub
 
@@ -305,7 +304,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Private Sub OnLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Process.Start hands the text to the shell. A target with no handler raises
         ' Win32Exception, which is not caught here.
-        Dim f As Process = Process.Start(StringTable.GetText(3301))
+        Process.Start(StringTable.GetText(3301))
     End Sub
 
 End Class
