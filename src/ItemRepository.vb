@@ -201,7 +201,7 @@ Public NotInheritable Class ItemRepository
 	Private Sub SearchBytes(ByVal pattern As Byte(), ByVal origin As Integer, ByVal firstOnly As Boolean, ByVal endOffset As Integer, ByVal results As List(Of Long))
 		Dim offset As Integer = Array.IndexOf(Of Byte)(mBuffer, pattern(0), origin)
 		While offset >= 0 AndAlso offset <= endOffset - pattern.Length
-			If results.Count > 0 AndAlso firstOnly <> False Then
+			If results.Count > 0 AndAlso firstOnly Then
 				Exit While
 			End If
 			Dim found As Byte() = New Byte(pattern.Length - 1) {}
@@ -211,11 +211,11 @@ Public NotInheritable Class ItemRepository
 				offset = Array.IndexOf(Of Byte)(mBuffer, pattern(0), offset + pattern.Length)
 			Else : offset = Array.IndexOf(Of Byte)(mBuffer, pattern(0), offset + 1)
 			End If
-			If results.Count > 0 AndAlso firstOnly <> False Then
+			If results.Count > 0 AndAlso firstOnly Then
 				Exit While
 			End If
 		End While
-		If Not mSearchThread.ThreadState <> ThreadState.Running Then mSearchThread.Abort()
+		If mSearchThread.ThreadState = ThreadState.Running Then mSearchThread.Abort()
 	End Sub
 	''' <summary>
 	''' An endOffset of -1 means the end of the buffer. The worker thread fills the shared
@@ -391,7 +391,7 @@ Public NotInheritable Class ItemRepository
 		mLastPosition = mPosition
 		' Array.Reverse works in place, so a big-endian write reverses a copy and leaves the
 		' caller's own array as it was.
-		If Not order <> Endian.BigEndian Then
+		If order = Endian.BigEndian Then
 			data = CType(data.Clone(), Byte())
 			Array.Reverse(data)
 		End If
