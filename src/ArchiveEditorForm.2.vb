@@ -172,7 +172,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreFifthValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button6.Click
+    Private Sub RestoreFifthValue(ByVal sender As Object, ByVal e As EventArgs) Handles SixthButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -182,7 +182,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSixthValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button7.Click
+    Private Sub RestoreSixthValue(ByVal sender As Object, ByVal e As EventArgs) Handles SeventhButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -192,7 +192,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreSeventhValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button8.Click
+    Private Sub RestoreSeventhValue(ByVal sender As Object, ByVal e As EventArgs) Handles EighthButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
@@ -202,7 +202,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         End If
     End Sub
 
-    Private Sub RestoreEighthValue(ByVal sender As Object, ByVal e As EventArgs) Handles Button9.Click
+    Private Sub RestoreEighthValue(ByVal sender As Object, ByVal e As EventArgs) Handles NinthButton.Click
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then

@@ -38,10 +38,10 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Friend WithEvents ThirdButton As System.Windows.Forms.Button
     Friend WithEvents FourthButton As System.Windows.Forms.Button
     Friend WithEvents FifthButton As System.Windows.Forms.Button
-    Friend WithEvents Button6 As System.Windows.Forms.Button
-    Friend WithEvents Button7 As System.Windows.Forms.Button
-    Friend WithEvents Button8 As System.Windows.Forms.Button
-    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents SixthButton As System.Windows.Forms.Button
+    Friend WithEvents SeventhButton As System.Windows.Forms.Button
+    Friend WithEvents EighthButton As System.Windows.Forms.Button
+    Friend WithEvents NinthButton As System.Windows.Forms.Button
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel

@@ -43,10 +43,10 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.ThirdButton = New System.Windows.Forms.Button()
         Me.FourthButton = New System.Windows.Forms.Button()
         Me.FifthButton = New System.Windows.Forms.Button()
-        Me.Button6 = New System.Windows.Forms.Button()
-        Me.Button7 = New System.Windows.Forms.Button()
-        Me.Button8 = New System.Windows.Forms.Button()
-        Me.Button9 = New System.Windows.Forms.Button()
+        Me.SixthButton = New System.Windows.Forms.Button()
+        Me.SeventhButton = New System.Windows.Forms.Button()
+        Me.EighthButton = New System.Windows.Forms.Button()
+        Me.NinthButton = New System.Windows.Forms.Button()
         Me.ComboBox1 = New System.Windows.Forms.ComboBox()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
@@ -401,41 +401,41 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.FifthButton.Text = ""
         Me.FifthButton.UseVisualStyleBackColor = True
         '
-        'Button6
+        'SixthButton
         '
-        Me.Button6.Location = New System.Drawing.Point(468, 207)
-        Me.Button6.Name = ""
-        Me.Button6.Size = New System.Drawing.Size(62, 22)
-        Me.Button6.TabIndex = 38
-        Me.Button6.Text = ""
-        Me.Button6.UseVisualStyleBackColor = True
+        Me.SixthButton.Location = New System.Drawing.Point(468, 207)
+        Me.SixthButton.Name = ""
+        Me.SixthButton.Size = New System.Drawing.Size(62, 22)
+        Me.SixthButton.TabIndex = 38
+        Me.SixthButton.Text = ""
+        Me.SixthButton.UseVisualStyleBackColor = True
         '
-        'Button7
+        'SeventhButton
         '
-        Me.Button7.Location = New System.Drawing.Point(468, 236)
-        Me.Button7.Name = ""
-        Me.Button7.Size = New System.Drawing.Size(62, 22)
-        Me.Button7.TabIndex = 39
-        Me.Button7.Text = ""
-        Me.Button7.UseVisualStyleBackColor = True
+        Me.SeventhButton.Location = New System.Drawing.Point(468, 236)
+        Me.SeventhButton.Name = ""
+        Me.SeventhButton.Size = New System.Drawing.Size(62, 22)
+        Me.SeventhButton.TabIndex = 39
+        Me.SeventhButton.Text = ""
+        Me.SeventhButton.UseVisualStyleBackColor = True
         '
-        'Button8
+        'EighthButton
         '
-        Me.Button8.Location = New System.Drawing.Point(468, 265)
-        Me.Button8.Name = ""
-        Me.Button8.Size = New System.Drawing.Size(62, 22)
-        Me.Button8.TabIndex = 40
-        Me.Button8.Text = ""
-        Me.Button8.UseVisualStyleBackColor = True
+        Me.EighthButton.Location = New System.Drawing.Point(468, 265)
+        Me.EighthButton.Name = ""
+        Me.EighthButton.Size = New System.Drawing.Size(62, 22)
+        Me.EighthButton.TabIndex = 40
+        Me.EighthButton.Text = ""
+        Me.EighthButton.UseVisualStyleBackColor = True
         '
-        'Button9
+        'NinthButton
         '
-        Me.Button9.Location = New System.Drawing.Point(468, 294)
-        Me.Button9.Name = ""
-        Me.Button9.Size = New System.Drawing.Size(62, 22)
-        Me.Button9.TabIndex = 41
-        Me.Button9.Text = ""
-        Me.Button9.UseVisualStyleBackColor = True
+        Me.NinthButton.Location = New System.Drawing.Point(468, 294)
+        Me.NinthButton.Name = ""
+        Me.NinthButton.Size = New System.Drawing.Size(62, 22)
+        Me.NinthButton.TabIndex = 41
+        Me.NinthButton.Text = ""
+        Me.NinthButton.UseVisualStyleBackColor = True
         '
         'ComboBox1
         '
@@ -472,10 +472,10 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.ClientSize = New System.Drawing.Size(536, 345)
         Me.Controls.Add(Me.LinkLabel1)
         Me.Controls.Add(Me.GroupBox2)
-        Me.Controls.Add(Me.Button9)
-        Me.Controls.Add(Me.Button8)
-        Me.Controls.Add(Me.Button7)
-        Me.Controls.Add(Me.Button6)
+        Me.Controls.Add(Me.NinthButton)
+        Me.Controls.Add(Me.EighthButton)
+        Me.Controls.Add(Me.SeventhButton)
+        Me.Controls.Add(Me.SixthButton)
         Me.Controls.Add(Me.FifthButton)
         Me.Controls.Add(Me.FourthButton)
         Me.Controls.Add(Me.ThirdButton)

@@ -61,7 +61,7 @@ Public Class ArchiveEditorFormTests
         _form.FirstNumericUpDown.Value = 300
         _form.SixthNumericUpDown.Value = 600
         _form.InputTextBox.Text = "Be"
-        _form.Button9.PerformClick()
+        _form.NinthButton.PerformClick()
         Assert.Equal(300, _form.FirstProgressBar.Value)
         Assert.Equal(600, _form.SixthProgressBar.Value)
         Assert.Equal(5100, _form.EighthProgressBar.Value)
