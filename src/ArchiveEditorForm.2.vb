@@ -71,28 +71,28 @@ Partial Public NotInheritable Class ArchiveEditorForm
         If Not _entries Is Nothing AndAlso Not _archive Is Nothing Then
             ' Expects a selection. SelectedIndex is -1 when nothing is selected, and the list
             ' indexer throws for it.
-            Dim f As BudgetLine = Me._entries(Me.ComboBox1.SelectedIndex)
-            Me.InputTextBox.Text = f.Label
+            Dim line As BudgetLine = Me._entries(Me.ComboBox1.SelectedIndex)
+            Me.InputTextBox.Text = line.Label
             ' Each spin box throws if the stored value lies outside its Minimum..Maximum range.
             ' Spin boxes are filled before gauges, so a failure here leaves every gauge unchanged.
-            Me.FirstNumericUpDown.Value = CDec(f.FirstValue)
-            Me.SecondNumericUpDown.Value = CDec(f.SecondValue)
-            Me.ThirdNumericUpDown.Value = CDec(f.ThirdValue)
-            Me.FourthNumericUpDown.Value = CDec(f.FourthValue)
-            Me.FifthNumericUpDown.Value = CDec(f.FifthValue)
-            Me.SixthNumericUpDown.Value = CDec(f.SixthValue)
-            Me.SeventhNumericUpDown.Value = CDec(f.SeventhValue)
-            Me.EighthNumericUpDown.Value = CDec(f.EighthValue)
+            Me.FirstNumericUpDown.Value = CDec(line.FirstValue)
+            Me.SecondNumericUpDown.Value = CDec(line.SecondValue)
+            Me.ThirdNumericUpDown.Value = CDec(line.ThirdValue)
+            Me.FourthNumericUpDown.Value = CDec(line.FourthValue)
+            Me.FifthNumericUpDown.Value = CDec(line.FifthValue)
+            Me.SixthNumericUpDown.Value = CDec(line.SixthValue)
+            Me.SeventhNumericUpDown.Value = CDec(line.SeventhValue)
+            Me.EighthNumericUpDown.Value = CDec(line.EighthValue)
             ' CInt throws OverflowException for stored values above Int32.MaxValue (2147483647),
             ' even when the spin box accepted them.
-            Me.FirstProgressBar.Value = CInt(f.FirstValue)
-            Me.SecondProgressBar.Value = CInt(f.SecondValue)
-            Me.ThirdProgressBar.Value = CInt(f.ThirdValue)
-            Me.FourthProgressBar.Value = CInt(f.FourthValue)
-            Me.FifthProgressBar.Value = CInt(f.FifthValue)
-            Me.SixthProgressBar.Value = CInt(f.SixthValue)
-            Me.SeventhProgressBar.Value = CInt(f.SeventhValue)
-            Me.EighthProgressBar.Value = CInt(f.EighthValue)
+            Me.FirstProgressBar.Value = CInt(line.FirstValue)
+            Me.SecondProgressBar.Value = CInt(line.SecondValue)
+            Me.ThirdProgressBar.Value = CInt(line.ThirdValue)
+            Me.FourthProgressBar.Value = CInt(line.FourthValue)
+            Me.FifthProgressBar.Value = CInt(line.FifthValue)
+            Me.SixthProgressBar.Value = CInt(line.SixthValue)
+            Me.SeventhProgressBar.Value = CInt(line.SeventhValue)
+            Me.EighthProgressBar.Value = CInt(line.EighthValue)
         End If
     End Sub
 
@@ -108,20 +108,20 @@ Partial Public NotInheritable Class ArchiveEditorForm
         If Me._filePath IsNot Nothing Then
             If Me._archive IsNot Nothing Then
                 If Not Me._entries Is Nothing Then
-                    Dim f As New List(Of NumericUpDown)
+                    Dim spinBoxes As New List(Of NumericUpDown)
                     ' Only direct children of the form are scanned. Spin boxes inside a panel or
                     ' group box are not reached.
                     For i = 0 To Me.Controls.Count - 1
                         ' Every control whose name contains this text must be a NumericUpDown, or
                         ' CType throws InvalidCastException.
                         If Me.Controls(i).Name.Contains(StringTable.GetText(2622)) Then
-                            f.Add(CType(Me.Controls(i), NumericUpDown))
+                            spinBoxes.Add(CType(Me.Controls(i), NumericUpDown))
                         End If
                     Next
                     ' Matches are collected before any value is set, so the loop above reads
                     ' Controls without interleaved changes.
-                    For i = 0 To f.Count - 1
-                        f(i).Value = f(i).Maximum
+                    For i = 0 To spinBoxes.Count - 1
+                        spinBoxes(i).Value = spinBoxes(i).Maximum
                     Next
                 End If
             End If
@@ -213,9 +213,9 @@ Partial Public NotInheritable Class ArchiveEditorForm
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        Using f As New OpenFileDialog
-            If f.ShowDialog(Me) = DialogResult.OK Then
-                Me.OpenArchive(f.FileName)
+        Using dialog As New OpenFileDialog
+            If dialog.ShowDialog(Me) = DialogResult.OK Then
+                Me.OpenArchive(dialog.FileName)
             End If
         End Using
     End Sub
@@ -232,18 +232,18 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me._entries = New List(Of BudgetLine)
         For i = 0 To CInt(Me._archive.Length \ RecordSize) - 1
             Me._archive.Position = CULng(i * RecordSize)
-            Dim f As New BudgetLine
-            f.Label = Me._archive.ReadString(ItemRepository.StringType.ASCII, 16, ItemRepository.Endian.LittleEndian).TrimEnd(ChrW(0))
-            f.FirstValue = Me._archive.ReadInt32()
-            f.SecondValue = Me._archive.ReadInt32()
-            f.ThirdValue = Me._archive.ReadInt32()
-            f.FourthValue = Me._archive.ReadInt32()
-            f.FifthValue = Me._archive.ReadInt32()
-            f.SixthValue = Me._archive.ReadInt32()
-            f.SeventhValue = Me._archive.ReadInt32()
-            f.EighthValue = Me._archive.ReadInt32()
-            Me._entries.Add(f)
-            Me.ComboBox1.Items.Add(f.Label)
+            Dim line As New BudgetLine
+            line.Label = Me._archive.ReadString(ItemRepository.StringType.ASCII, 16, ItemRepository.Endian.LittleEndian).TrimEnd(ChrW(0))
+            line.FirstValue = Me._archive.ReadInt32()
+            line.SecondValue = Me._archive.ReadInt32()
+            line.ThirdValue = Me._archive.ReadInt32()
+            line.FourthValue = Me._archive.ReadInt32()
+            line.FifthValue = Me._archive.ReadInt32()
+            line.SixthValue = Me._archive.ReadInt32()
+            line.SeventhValue = Me._archive.ReadInt32()
+            line.EighthValue = Me._archive.ReadInt32()
+            Me._entries.Add(line)
+            Me.ComboBox1.Items.Add(line.Label)
         Next
         Me._filePath = path
         Me.ComboBox1.SelectedIndex = 0
@@ -252,20 +252,20 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Private Sub SaveArchive(ByVal sender As Object, ByVal e As EventArgs) Handles FirstToolButton.Click
         If Me._filePath IsNot Nothing Then
             For i = 0 To Me._entries.Count - 1
-                Dim f As BudgetLine = Me._entries(i)
+                Dim line As BudgetLine = Me._entries(i)
                 Me._archive.Position = CULng(i * RecordSize)
                 Me._archive.FillStream(16)
                 Me._archive.SeekBack()
-                Me._archive.WriteString(f.Label, ItemRepository.StringType.ASCII, ItemRepository.Endian.LittleEndian)
+                Me._archive.WriteString(line.Label, ItemRepository.StringType.ASCII, ItemRepository.Endian.LittleEndian)
                 Me._archive.Position = CULng(i * RecordSize + 16)
-                Me._archive.WriteInt32(CInt(f.FirstValue))
-                Me._archive.WriteInt32(CInt(f.SecondValue))
-                Me._archive.WriteInt32(CInt(f.ThirdValue))
-                Me._archive.WriteInt32(CInt(f.FourthValue))
-                Me._archive.WriteInt32(CInt(f.FifthValue))
-                Me._archive.WriteInt32(CInt(f.SixthValue))
-                Me._archive.WriteInt32(CInt(f.SeventhValue))
-                Me._archive.WriteInt32(CInt(f.EighthValue))
+                Me._archive.WriteInt32(CInt(line.FirstValue))
+                Me._archive.WriteInt32(CInt(line.SecondValue))
+                Me._archive.WriteInt32(CInt(line.ThirdValue))
+                Me._archive.WriteInt32(CInt(line.FourthValue))
+                Me._archive.WriteInt32(CInt(line.FifthValue))
+                Me._archive.WriteInt32(CInt(line.SixthValue))
+                Me._archive.WriteInt32(CInt(line.SeventhValue))
+                Me._archive.WriteInt32(CInt(line.EighthValue))
             Next
             IO.File.WriteAllBytes(Me._filePath, Me._archive.Data)
         End If
@@ -276,8 +276,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
     End Sub
 
     Private Sub ShowSummary(ByVal sender As Object, ByVal e As EventArgs) Handles SecondToolButton.Click
-        Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
-        With f
+        With New System.Text.StringBuilder
             ' The first line carries the form's current caption, so it reflects any caption set at
             ' run time.
             .AppendLine(StringTable.GetText(2649) & Me.Text)
@@ -291,8 +290,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
     End Sub
 
     Private Sub ShowHelp(ByVal sender As Object, ByVal e As EventArgs) Handles FourthToolButton.Click
-        Dim f As System.Text.StringBuilder = New System.Text.StringBuilder
-        With f
+        With New System.Text.StringBuilder
             .AppendLine(StringTable.GetText(3009))
             .AppendLine(StringTable.GetText(3118))
             .AppendLine(StringTable.GetText(3195))
