@@ -7,7 +7,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
     Friend WithEvents SecondToolButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ThirdToolButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents FourthToolButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents OptionsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents NameGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents InputTextBox As System.Windows.Forms.TextBox
     Friend WithEvents FirstLabel As System.Windows.Forms.Label
     Friend WithEvents SecondLabel As System.Windows.Forms.Label

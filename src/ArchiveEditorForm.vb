@@ -12,7 +12,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.SecondToolButton = New System.Windows.Forms.ToolStripButton()
         Me.ThirdToolButton = New System.Windows.Forms.ToolStripButton()
         Me.FourthToolButton = New System.Windows.Forms.ToolStripButton()
-        Me.OptionsGroupBox = New System.Windows.Forms.GroupBox()
+        Me.NameGroupBox = New System.Windows.Forms.GroupBox()
         Me.InputTextBox = New System.Windows.Forms.TextBox()
         Me.FirstLabel = New System.Windows.Forms.Label()
         Me.SecondLabel = New System.Windows.Forms.Label()
@@ -51,7 +51,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
         Me.MainToolStrip.SuspendLayout()
-        Me.OptionsGroupBox.SuspendLayout()
+        Me.NameGroupBox.SuspendLayout()
         CType(Me.FirstNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SecondNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ThirdNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -114,15 +114,15 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.FourthToolButton.Size = New System.Drawing.Size(28, 28)
         Me.FourthToolButton.ToolTipText = "Spin Transform Attack"
         '
-        'OptionsGroupBox
+        'NameGroupBox
         '
-        Me.OptionsGroupBox.Controls.Add(Me.InputTextBox)
-        Me.OptionsGroupBox.Location = New System.Drawing.Point(171, 34)
-        Me.OptionsGroupBox.Name = ""
-        Me.OptionsGroupBox.Size = New System.Drawing.Size(214, 52)
-        Me.OptionsGroupBox.TabIndex = 1
-        Me.OptionsGroupBox.TabStop = False
-        Me.OptionsGroupBox.Text = ""
+        Me.NameGroupBox.Controls.Add(Me.InputTextBox)
+        Me.NameGroupBox.Location = New System.Drawing.Point(171, 34)
+        Me.NameGroupBox.Name = ""
+        Me.NameGroupBox.Size = New System.Drawing.Size(214, 52)
+        Me.NameGroupBox.TabIndex = 1
+        Me.NameGroupBox.TabStop = False
+        Me.NameGroupBox.Text = ""
         '
         'InputTextBox
         '
@@ -505,7 +505,7 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.Controls.Add(Me.ThirdLabel)
         Me.Controls.Add(Me.SecondLabel)
         Me.Controls.Add(Me.FirstLabel)
-        Me.Controls.Add(Me.OptionsGroupBox)
+        Me.Controls.Add(Me.NameGroupBox)
         Me.Controls.Add(Me.MainToolStrip)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.MaximizeBox = False
@@ -513,8 +513,8 @@ Partial Public NotInheritable Class ArchiveEditorForm
         Me.Text = "DragonBallZ Ultimate Tenchaichi"
         Me.MainToolStrip.ResumeLayout(False)
         Me.MainToolStrip.PerformLayout()
-        Me.OptionsGroupBox.ResumeLayout(False)
-        Me.OptionsGroupBox.PerformLayout()
+        Me.NameGroupBox.ResumeLayout(False)
+        Me.NameGroupBox.PerformLayout()
         CType(Me.FirstNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SecondNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ThirdNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
